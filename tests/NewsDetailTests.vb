@@ -47,6 +47,8 @@ Public Class NewsDetailTests
 
     <Fact>
     Public Sub IdThatIsNotANumberIsAServerError()
-        Assert.Equal(HttpStatusCode.InternalServerError, client.GetAsync("NewsDetail.aspx?NID=abc").Result.StatusCode)
+        Dim response As HttpResponseMessage = client.GetAsync("NewsDetail.aspx?NID=abc").Result
+        Assert.Equal(HttpStatusCode.InternalServerError, response.StatusCode)
+        Assert.Contains("System.FormatException", response.Content.ReadAsStringAsync().Result)
     End Sub
 End Class
