@@ -15,7 +15,7 @@ fastcgi-mono-server4 /applications=/:"$PWD/src" /socket=tcp:127.0.0.1:9000 &
 fastcgi=$!
 nginx -p "$run" -c "$run/nginx.conf" &
 web=$!
-trap 'kill $fastcgi $web 2>/dev/null' EXIT
+trap 'kill $fastcgi $web 2>/dev/null; rm -rf "$run"' EXIT
 trap exit INT TERM
 for port in 9000 $PORT; do
     for i in $(seq 60); do
