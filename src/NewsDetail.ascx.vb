@@ -16,8 +16,8 @@ Public Class control_NewsDetail
     Dim BoNews As New BO_News
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' The string converts implicitly to Integer, so a value that is not a number throws here.
-        intNewsID = Request.QueryString("NID").Replace("'", "").Trim
+        ' A missing or non-numeric value gives 0.
+        Integer.TryParse((Request.QueryString("NID") & "").Replace("'", "").Trim, intNewsID)
         ' Redirect ends the response here, so the lookup below runs only for a nonzero number.
         If intNewsID = 0 Then
             Response.Redirect(Request.ServerVariables("HTTP_REFERER"))
@@ -31,7 +31,7 @@ Public Class control_NewsDetail
             ' The encoded heading is reused below as the image alt text.
             lblTitle.Text = Server.HtmlEncode(dtNewsDetail.Rows(0)("Heading").ToString)
             ltlDesc.Text = dtNewsDetail.Rows(0)("Detail")
-            Dim strImage As String = dtNewsDetail.Rows(0)("NewsImage")
+            Dim strImage As String = dtNewsDetail.Rows(0)("NewsImage").ToString
             ' A blank image name falls back to 1.png.
             If strImage.Trim = "" Then
                 strImage = "1.png"

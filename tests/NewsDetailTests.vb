@@ -23,9 +23,12 @@ Public Class NewsDetailTests
         Assert.Matches("onclick=""return hs.expand\(this\)"">\s*<img id=""ctl01_imgImage""[^>]*/>\s*</a>\s*</div>\s*</td>\s*</tr>\s*</table>\s*</td>\s*</tr>\s*</table>\s*</body>", html)
     End Sub
 
-    <Fact>
-    Public Sub ZeroGoesBackToTheReferringPage()
-        Dim request As New HttpRequestMessage(HttpMethod.Get, "NewsDetail.aspx?NID=0")
+    <Theory>
+    <InlineData("?NID=0")>
+    <InlineData("?NID=abc")>
+    <InlineData("")>
+    Public Sub ZeroMissingOrNonNumericIdGoesBackToTheReferringPage(ByVal query As String)
+        Dim request As New HttpRequestMessage(HttpMethod.Get, "NewsDetail.aspx" & query)
         request.Headers.Referrer = New Uri(client.BaseAddress, "List.aspx")
         Dim response As HttpResponseMessage = client.SendAsync(request).Result
         Assert.Equal(HttpStatusCode.Found, response.StatusCode)
@@ -46,9 +49,7 @@ Public Class NewsDetailTests
     End Sub
 
     <Fact>
-    Public Sub IdThatIsNotANumberIsAServerError()
-        Dim response As HttpResponseMessage = client.GetAsync("NewsDetail.aspx?NID=abc").Result
-        Assert.Equal(HttpStatusCode.InternalServerError, response.StatusCode)
-        Assert.Contains("System.FormatException", response.Content.ReadAsStringAsync().Result)
+    Public Sub ItemWithNoImageIsShown()
+        Assert.Contains(">Winter market opens</span>", GetPage("3"))
     End Sub
 End Class

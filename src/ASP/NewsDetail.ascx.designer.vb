@@ -67,7 +67,7 @@ Namespace ASP
         Public Sub __DataBind__control2(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim container As Control = target.BindingContainer
-            target.SetDataBoundString(0, Convert.ToString("~/News/newsimages/" & Me.Eval("NewsImage"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, Convert.ToString(Me.ResolveUrl("~/News/newsimages/" & Me.Eval("NewsImage")), CultureInfo.CurrentCulture))
         End Sub
 
         <DebuggerNonUserCode()>
