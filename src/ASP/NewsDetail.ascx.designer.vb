@@ -66,7 +66,6 @@ Namespace ASP
 
         Public Sub __DataBind__control2(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
-            Dim container As Control = target.BindingContainer
             target.SetDataBoundString(0, Convert.ToString(Me.ResolveUrl("~/News/newsimages/" & Me.Eval("NewsImage")), CultureInfo.CurrentCulture))
         End Sub
 
@@ -84,7 +83,6 @@ Namespace ASP
 
         Public Sub __DataBindingimgImage(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As HtmlImage = CType(sender, HtmlImage)
-            Dim container As Control = target.BindingContainer
             target.Src = Convert.ToString("~/News/newsimages/" & Me.Eval("NewsImage"), CultureInfo.CurrentCulture)
         End Sub
 
