@@ -22,7 +22,7 @@ Public Class control_NewsDetail
         If intNewsID = 0 Then
             Response.Redirect(Request.ServerVariables("HTTP_REFERER"))
         End If
-        Dim dtNewsDetail As New DataTable
+        Dim dtNewsDetail As DataTable
         Dim sImage As String = ""
         dtNewsDetail = BoNews.tblNews.GetNewsDetails(intNewsID)
         ' With no matching row, the controls keep their empty defaults.
